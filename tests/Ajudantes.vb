@@ -1,0 +1,116 @@
+Imports System.Reflection
+Imports InstaladorJalveLio
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Public Module Ajudantes
+
+    ''' <summary>
+    ''' When set, each message box that Dialogos answers is also written to the output.
+    ''' </summary>
+    Public Ecoar As Boolean
+
+    ''' <summary>
+    ''' Runs acao while a timer answers the modal dialogs that it opens: a message box is read and
+    ''' closed, any other dialog gets the next of passos, or is closed when none is left. The
+    ''' messages come back in the order they were shown.
+    ''' </summary>
+    Public Function Dialogos(acao As Action, ParamArray passos As Action(Of Form)()) As List(Of String)
+        Dim Mensagens As New List(Of String)
+        Dim Fila As New Queue(Of Action(Of Form))(passos)
+        Dim Pendente As Boolean = False
+        Dim Relogio As New Timer With {.Interval = 50}
+        AddHandler Relogio.Tick,
+            Sub()
+                If Pendente Then Return
+                Dim Topo As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
+                If Topo Is Nothing Then Return
+                If Topo.GetType().Name = "MessageBoxForm" Then
+                    Dim Texto As String = CStr(Topo.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Topo)).Trim()
+                    Mensagens.Add(Texto)
+                    If Ecoar Then Console.WriteLine(Texto)
+                    Topo.Close()
+                Else
+                    ' The step is posted, so that a dialog it opens is answered by later ticks.
+                    Dim Passo As Action(Of Form) = If(Fila.Count > 0, Fila.Dequeue(), Sub(f) f.Close())
+                    Pendente = True
+                    Topo.BeginInvoke(Sub()
+                                         Pendente = False
+                                         Passo(Topo)
+                                     End Sub)
+                End If
+            End Sub
+        Relogio.Start()
+        Try
+            acao()
+        Finally
+            Relogio.Dispose()
+        End Try
+        Return Mensagens
+    End Function
+
+    ''' <summary>
+    ''' Types texto into the field and presses the key tecla, as the user would.
+    ''' </summary>
+    Public Sub Digita(campo As Control, texto As String, tecla As Char)
+        campo.Text = texto
+        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(campo, {New KeyPressEventArgs(tecla)})
+    End Sub
+
+    ''' <summary>
+    ''' Leaves next to the exe only the given install-media folders.
+    ''' </summary>
+    Public Sub Midia(ParamArray pastas As String())
+        For Each Pasta As String In {"Server64", "Server32", "Sqlncli64", "Sqlncli32", "Dlls", "Dlls impressora", "Fonts"}
+            Dim Caminho As String = Path.Combine(Application.StartupPath, Pasta)
+            If Directory.Exists(Caminho) Then Directory.Delete(Caminho, True)
+        Next
+        For Each Pasta As String In pastas
+            Directory.CreateDirectory(Path.Combine(Application.StartupPath, Pasta))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Makes a new scratch working folder the current one; Windows paths such as C:\MCUtil land in it.
+    ''' </summary>
+    Public Function Trabalho() As String
+        Dim Pasta As String = Path.Combine(Path.GetTempPath(), "jalvelio-" & Path.GetRandomFileName())
+        Directory.CreateDirectory(Pasta)
+        Environment.CurrentDirectory = Pasta
+        Return Pasta
+    End Function
+
+    ''' <summary>
+    ''' Makes an empty file of the given name in the working folder. It is moved into place, since
+    ''' Mono with MONO_IOMAP would write a new file under C:\...\ into nested folders instead.
+    ''' </summary>
+    Public Sub Arquivo(nome As String)
+        File.Move(Path.GetTempFileName(), nome)
+    End Sub
+
+    ''' <summary>
+    ''' Opens the program's default instance of the main window anew, with the given install media
+    ''' and a new working folder.
+    ''' </summary>
+    Public Function AbrePrincipal(ParamArray pastas As String()) As frmPrincipal
+        Midia(pastas)
+        Trabalho()
+        Global.InstaladorJalveLio.My.MyProject.Forms.frmPrincipal = Nothing
+        Dim Principal As frmPrincipal = Global.InstaladorJalveLio.My.MyProject.Forms.frmPrincipal
+        Principal.Show()
+        Return Principal
+    End Function
+
+End Module
+
+''' <summary>
+''' Starts the installer as the system starts it, from this exe's folder, and writes out each
+''' message box it shows.
+''' </summary>
+Public Module Inicio
+    Public Sub Main()
+        Console.OutputEncoding = Text.Encoding.UTF8
+        Ecoar = True
+        Dialogos(Sub() GetType(frmPrincipal).Assembly.EntryPoint.Invoke(Nothing, {New String() {}}))
+    End Sub
+End Module
