@@ -604,10 +604,10 @@ Module Funcoes
                 'Veirifica a versão do windows para indicar o destino
                 If Environment.Is64BitOperatingSystem Then
                     'Windows 64 bits
-                    FullPathDestino = "C:\Windows\SysWOW64" & Mid(FullPathOriginal, InStrRev(FullPathOriginal, "\"), (FullPathOriginal.Length))
+                    FullPathDestino = "C:\Windows\SysWOW64\" & fileInfo(i).Name
                 Else
                     'Windows 32 bits
-                    FullPathDestino = "C:\Windows\System32" & Mid(FullPathOriginal, InStrRev(FullPathOriginal, "\"), (FullPathOriginal.Length))
+                    FullPathDestino = "C:\Windows\System32\" & fileInfo(i).Name
                 End If
 
                 Try
@@ -623,7 +623,7 @@ Module Funcoes
                     Erros.Add("Ocorreu um erro ao mover a dll " & FullPathOriginal & ". Erro registrado: " & ex.Message)
                 End Try
 
-                Shell("regsvr32 /s """ & FullPathDestino & "", AppWinStyle.Hide, True)
+                Shell("regsvr32 /s """ & FullPathDestino & """", AppWinStyle.Hide, True)
             Next
 
         Catch ex As Exception
@@ -655,7 +655,7 @@ Module Funcoes
                 Rtn = -2
                 Try
                     FullPathOriginal = fileInfo(i).FullName.ToString
-                    FullPathDestino = "C:\Windows\Fonts" & Mid(FullPathOriginal, InStrRev(FullPathOriginal, "\"), (FullPathOriginal.Length))
+                    FullPathDestino = "C:\Windows\Fonts\" & fileInfo(i).Name
 
                     If (System.IO.File.Exists(FullPathDestino)) Then
                         System.IO.File.Delete(FullPathDestino)
@@ -705,10 +705,10 @@ Module Funcoes
 
                     If Environment.Is64BitOperatingSystem Then
                         'Windows 64 bits
-                        FullPathDestino = "C:\Windows\SysWOW64" & Mid(FullPathOriginal, InStrRev(FullPathOriginal, "\"), (FullPathOriginal.Length))
+                        FullPathDestino = "C:\Windows\SysWOW64\" & fileInfo(i).Name
                     Else
                         'Windows 32 bits
-                        FullPathDestino = "C:\Windows\System32" & Mid(FullPathOriginal, InStrRev(FullPathOriginal, "\"), (FullPathOriginal.Length))
+                        FullPathDestino = "C:\Windows\System32\" & fileInfo(i).Name
                     End If
 
 

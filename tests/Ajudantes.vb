@@ -89,6 +89,28 @@ Public Module Ajudantes
     End Sub
 
     ''' <summary>
+    ''' Makes a system's folder with the given files in it, as its install leaves them.
+    ''' </summary>
+    Public Sub Instala(pasta As String, ParamArray arquivos As String())
+        Directory.CreateDirectory(pasta)
+        For Each Nome As String In arquivos
+            Arquivo(pasta & "\" & Nome)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' A step for Dialogos: turns the named toggles of the systems dialog on and saves.
+    ''' </summary>
+    Public Function Escolhe(ParamArray toggles As String()) As Action(Of Form)
+        Return Sub(S)
+                   For Each Nome As String In toggles
+                       DirectCast(S.Controls(Nome), CheckBox).Checked = True
+                   Next
+                   DirectCast(S, frmSistemas).btGravar.PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>
     ''' Opens the program's default instance of the main window anew, with the given install media
     ''' and a new working folder.
     ''' </summary>
@@ -99,6 +121,29 @@ Public Module Ajudantes
         Dim Principal As frmPrincipal = Global.InstaladorJalveLio.My.MyProject.Forms.frmPrincipal
         Principal.Show()
         Return Principal
+    End Function
+
+    ''' <summary>
+    ''' Turns every toggle of the tab off but the given ones.
+    ''' </summary>
+    Public Sub SoLiga(ParamArray ligados As CheckBox())
+        ' Backup goes first: while it is on, the terminal's shortcut toggle can't be turned off.
+        For Each Toggle As CheckBox In ligados(0).Parent.Controls.OfType(Of CheckBox)().OrderBy(Function(t) Not t.Name.StartsWith("tgBackup"))
+            Toggle.Checked = False
+        Next
+        For Each Toggle As CheckBox In ligados
+            Toggle.Checked = True
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The messages that the Advertência button lists, read off frmErro's grid.
+    ''' </summary>
+    Public Function Advertencias(F As frmPrincipal) As List(Of String)
+        Dim Linhas As New List(Of String)
+        Dialogos(Sub() F.btAdvertencia.PerformClick(),
+                 Sub(E) Linhas.AddRange(DirectCast(E, frmErro).Grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value))))
+        Return Linhas
     End Function
 
 End Module

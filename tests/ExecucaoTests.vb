@@ -8,19 +8,6 @@ Public Class ExecucaoTests
     Private Const Politicas As String = "HKEY_LOCAL_MACHINE\Software\Microsoft\Windows\CurrentVersion\Policies\System"
 
     ''' <summary>
-    ''' Turns every toggle of the tab off but the given ones.
-    ''' </summary>
-    Private Shared Sub SoLiga(ParamArray ligados As CheckBox())
-        Dim Painel As Control = ligados(0).Parent
-        For Each Toggle As CheckBox In Painel.Controls.OfType(Of CheckBox)().Where(Function(t) t.Name.StartsWith("tgBackup"))
-            Toggle.Checked = False
-        Next
-        For Each Toggle As CheckBox In Painel.Controls.OfType(Of CheckBox)()
-            Toggle.Checked = ligados.Contains(Toggle)
-        Next
-    End Sub
-
-    ''' <summary>
     ''' Runs with central de ações and the date format on, from a registry without their values:
     ''' the run ends in success and the values are written.
     ''' </summary>
@@ -61,10 +48,7 @@ Public Class ExecucaoTests
         Assert.Equal(Color.Red, F.lblNativeClient.ForeColor)
         Assert.NotEqual(Color.Red, F.lblCentralAcoesT.ForeColor)
         Assert.True(F.btAdvertencia.Visible)
-        Dim Linhas As New List(Of String)
-        Dialogos(Sub() F.btAdvertencia.PerformClick(),
-                 Sub(E) Linhas.AddRange(DirectCast(E, frmErro).Grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value))))
-        Assert.Equal({"Erro ao instalar o Native Client 10."}, Linhas)
+        Assert.Equal({"Erro ao instalar o Native Client 10."}, Advertencias(F))
     End Sub
 
 End Class

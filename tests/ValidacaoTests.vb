@@ -9,23 +9,9 @@ Public Class ValidacaoTests
         Return Mensagens
     End Function
 
-    ''' <summary>
-    ''' Chooses Farma, ECF and, on a server, Backup in the systems dialog, and saves.
-    ''' </summary>
-    Private Shared Sub EscolheFarmaEcf(S As Form)
-        Dim Sist As frmSistemas = DirectCast(S, frmSistemas)
-        Sist.tgViaFarma.Checked = True
-        Sist.tgEcf.Checked = True
-        Sist.tgBackup.Checked = Sist.tgBackup.Enabled
-        Sist.btGravar.PerformClick()
-    End Sub
-
     Private Shared Sub CriaSistemas()
-        Directory.CreateDirectory("C:\MelnoTix")
-        Arquivo("C:\MelnoTix\MelnoTix.exe")
-        Arquivo("C:\MelnoTix\DMBackup.exe")
-        Directory.CreateDirectory("C:\MCEcf")
-        Arquivo("C:\MCEcf\MCEcf.exe")
+        Instala("C:\MelnoTix", "MelnoTix.exe", "DMBackup.exe")
+        Instala("C:\MCEcf", "MCEcf.exe")
     End Sub
 
     <Fact>
@@ -52,7 +38,7 @@ Public Class ValidacaoTests
         F.tgUsuarioSQL.Checked = False
         F.tgBackup.Checked = True
         CriaSistemas()
-        Assert.Empty(Valida(F, AddressOf EscolheFarmaEcf))
+        Assert.Empty(Valida(F, Escolhe("tgViaFarma", "tgEcf", "tgBackup")))
         Assert.True(F.tgdll.Checked And F.tgdllimp.Checked And F.tgFontes.Checked)
         Assert.True(Directory.Exists("C:\MCBkp"))
         F.tgdll.Checked = False
@@ -71,7 +57,7 @@ Public Class ValidacaoTests
         Assert.False(Directory.Exists("C:\MCUtil"))
         F.tgBackupT.Checked = True
         CriaSistemas()
-        Assert.Empty(Valida(F, AddressOf EscolheFarmaEcf))
+        Assert.Empty(Valida(F, Escolhe("tgViaFarma", "tgEcf")))
         Assert.True(F.tgdllT.Checked And F.tgdllimpT.Checked And F.tgfontesT.Checked)
         Assert.True(Directory.Exists("C:\MCBkp") And Directory.Exists("C:\MCUtil"))
         F.tgdllimpT.Checked = False
