@@ -170,6 +170,14 @@ Public Class frmPrincipal
                     lblAtalho.ForeColor = Color.Red
                 End If
             End If
+            If tgInicializar.Checked Then
+                lblStatus.Text = "Criando atalhos no inicializar..."
+                Pause(1)
+                If CriaIniciarlizar(Sistemas) = False Then
+                    Erro.Add("Erro ao criar os atalhos do sistema no inicializar.")
+                    lblInicializar.ForeColor = Color.Red
+                End If
+            End If
             If tgBackup.Checked Then
                 lblStatus.Text = "Configurando compartilhamento de backup..."
                 Pause(0)

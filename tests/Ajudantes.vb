@@ -77,6 +77,9 @@ Public Module Ajudantes
         Dim Pasta As String = Path.Combine(Path.GetTempPath(), "jalvelio-" & Path.GetRandomFileName())
         Directory.CreateDirectory(Pasta)
         Environment.CurrentDirectory = Pasta
+        ' The desktop and the startup folder (under the config folder) are kept in it too.
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", Path.Combine(Pasta, "Desktop"))
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Pasta, "config"))
         Return Pasta
     End Function
 
