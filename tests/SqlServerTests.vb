@@ -21,14 +21,7 @@ Public Class SqlServerTests
     ''' </summary>
     Private Shared Sub Para()
         For Each Conta As String() In {({"Elbera", SenhaBd}), ({"Elbera", "outra"}), ({"sa", SenhaBd})}
-            Try
-                Using Conexao As New SqlConnection("Data Source=LocalHost;User Id=" & Conta(0) & ";Password=" & Conta(1) & ";Pooling=false")
-                    Conexao.Open()
-                    Call New SqlCommand("SHUTDOWN", Conexao).ExecuteNonQuery()
-                    Exit For
-                End Using
-            Catch ex As SqlException
-            End Try
+            If Consulta(Conta(0), Conta(1), "SHUTDOWN") <> "recusado" Then Exit For
         Next
         SqlConnection.ClearAllPools()
         For Tentativa As Integer = 1 To 50
