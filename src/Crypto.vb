@@ -30,7 +30,7 @@ Public Class Crypto
             TripleDES.Mode = CipherMode.ECB
 
             'Convertemos a válor que será codificado em uma array de bytes
-            Unencrypteddata = ASCIIEncoding.ASCII.GetBytes(stringToEncrypt)
+            Unencrypteddata = Encoding.UTF8.GetBytes(stringToEncrypt)
 
             'Realizamos a codificação e retornando o valor criptografado 
             Return Convert.ToBase64String(TripleDES.CreateEncryptor().TransformFinalBlock(Unencrypteddata, 0, Unencrypteddata.Length))
@@ -63,7 +63,7 @@ Public Class Crypto
             'Convertemos a válor que será codificado em uma array de bytes
             encrypteddata = Convert.FromBase64String(encryptedString)
 
-            Return ASCIIEncoding.ASCII.GetString(TripleDES.CreateDecryptor().TransformFinalBlock(encrypteddata, 0, encrypteddata.Length))
+            Return Encoding.UTF8.GetString(TripleDES.CreateDecryptor().TransformFinalBlock(encrypteddata, 0, encrypteddata.Length))
 
         Catch ex As Exception
 
