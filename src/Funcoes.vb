@@ -422,14 +422,14 @@ Module Funcoes
             '«««««ACRESCENTAR EXCEÇÃO PARA COMPARTILHAMENTO DOS DEMAIS DIRETÓRIOS»»»»»»
             '«««««MBHSist»»»»»»»
             If (Compartilhamentos.ContainsKey("Farma") Or Compartilhamentos.ContainsKey("Shop")) Then
-                Shell("net share MBHSist=C:\MBHSist /grant:Todos,Full", AppWinStyle.Hide, True)
+                Shell("net share MBHSist=C:\MBHSist /grant:Todos,Change", AppWinStyle.Hide, True)
             End If
             '«««««MCSngpc»»»»»»»
             If (Compartilhamentos.ContainsKey("SNGPC")) Then
-                Shell("net share MCSngpc=C:\MCSngpc /grant:Todos,Full", AppWinStyle.Hide, True)
+                Shell("net share MCSngpc=C:\MCSngpc /grant:Todos,Change", AppWinStyle.Hide, True)
             End If
             '«««««MCutil»»»»»»»
-            Shell("net share MCUtil=C:\MCutil /grant:Todos,Full", AppWinStyle.Hide, True)
+            Shell("net share MCUtil=C:\MCutil /grant:Todos,Change", AppWinStyle.Hide, True)
 
             Return True
 
@@ -442,7 +442,7 @@ Module Funcoes
         Try
             '('########## REMOÇÃO DOS COMPARTILHAMENTOS PADRÕES DO WINDOWS ##########
             Shell("net share MCBkp /delete", AppWinStyle.Hide, True)
-            Shell("net share MCBkp=C:\MCBkp /grant:Todos,Full", AppWinStyle.Hide, True)
+            Shell("net share MCBkp=C:\MCBkp /grant:Todos,Change", AppWinStyle.Hide, True)
 
             Return True
         Catch ex As Exception
@@ -461,9 +461,9 @@ Module Funcoes
             Shell("net share Users /delete", AppWinStyle.Hide, True)
 
             '«««««MCutil»»»»»»»
-            Shell("net share MCUtil=C:\MCutil /grant:Todos,Full", AppWinStyle.Hide, True)
+            Shell("net share MCUtil=C:\MCutil /grant:Todos,Change", AppWinStyle.Hide, True)
             '«««««MCBkp»»»»»»»
-            Shell("net share MCBkp=C:\MCBkp /grant:Todos,Full", AppWinStyle.Hide, True)
+            Shell("net share MCBkp=C:\MCBkp /grant:Todos,Change", AppWinStyle.Hide, True)
 
             Return True
         Catch ex As Exception
@@ -501,8 +501,8 @@ Module Funcoes
             Shell("ICACLS C:\MCutil /GRANT Todos:(CI)(OI)F", AppWinStyle.Hide, True)
             Shell("ICACLS C:\MCBkp /GRANT Todos:(CI)(OI)F", AppWinStyle.Hide, True)
 
-            Shell("ICACLS C:\ /GRANT ""Usuários autenticados"":(CI)(OI)F", AppWinStyle.Hide, True)
-            Shell("ICACLS C:\ /GRANT Usuários:(CI)(OI)F", AppWinStyle.Hide, True)
+            Shell("ICACLS C:\ /GRANT ""Usuários autenticados"":(CI)(OI)M", AppWinStyle.Hide, True)
+            Shell("ICACLS C:\ /GRANT Usuários:(CI)(OI)M", AppWinStyle.Hide, True)
             Shell("ICACLS C:\ /GRANT Sistema:(CI)(OI)F", AppWinStyle.Hide, True)
             Shell("ICACLS C:\ /GRANT Administradores:(CI)(OI)F", AppWinStyle.Hide, True)
 
@@ -667,6 +667,9 @@ Module Funcoes
 
                     If Rtn = 0 Then
                         Erros.Add("Ocorreu um erro ao instalar a fonte " & FullPathDestino)
+                    Else
+                        'Registra a fonte para que seja carregada também após reiniciar o Windows.
+                        Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows NT\CurrentVersion\Fonts", Path.GetFileNameWithoutExtension(fileInfo(i).Name), fileInfo(i).Name)
                     End If
 
                 Catch ex As Exception

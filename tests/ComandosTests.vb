@@ -22,8 +22,8 @@ ICACLS C:\MCSngpc /GRANT Todos:(CI)(OI)F
 ICACLS C:\MCecf /GRANT Todos:(CI)(OI)F
 ICACLS C:\MCutil /GRANT Todos:(CI)(OI)F
 ICACLS C:\MCBkp /GRANT Todos:(CI)(OI)F
-ICACLS C:\ /GRANT ""Usuários autenticados:(CI)(OI)F""
-ICACLS C:\ /GRANT Usuários:(CI)(OI)F
+ICACLS C:\ /GRANT ""Usuários autenticados:(CI)(OI)M""
+ICACLS C:\ /GRANT Usuários:(CI)(OI)M
 ICACLS C:\ /GRANT Sistema:(CI)(OI)F
 ICACLS C:\ /GRANT Administradores:(CI)(OI)F
 netsh advfirewall set all state on
@@ -53,11 +53,11 @@ net share MCBkp /delete
 net share MCUtil /delete
 net share C /delete
 net share Users /delete
-net share MBHSist=C:\MBHSist /grant:Todos,Full
-net share MCSngpc=C:\MCSngpc /grant:Todos,Full
-net share MCUtil=C:\MCutil /grant:Todos,Full
+net share MBHSist=C:\MBHSist /grant:Todos,Change
+net share MCSngpc=C:\MCSngpc /grant:Todos,Change
+net share MCUtil=C:\MCutil /grant:Todos,Change
 net share MCBkp /delete
-net share MCBkp=C:\MCBkp /grant:Todos,Full"
+net share MCBkp=C:\MCBkp /grant:Todos,Change"
         Assert.Equal(Esperado.Split({vbCrLf, vbLf}, StringSplitOptions.None), Executa(F, Escolhe("tgViaFarma", "tgSngpc", "tgBackup")))
     End Sub
 
@@ -68,7 +68,7 @@ net share MCBkp=C:\MCBkp /grant:Todos,Full"
         Instala("C:\MelnoTix", "MelnoTix.exe")
         SoLiga(F.tgBackupT, F.tgNativeClient)
         Dim Msi As String = Application.StartupPath & "\Sqlncli64\Setup.msi"
-        Assert.Equal({"net share MCBkp /delete", "net share MCBkp=C:\MCBkp /grant:Todos,Full",
+        Assert.Equal({"net share MCBkp /delete", "net share MCBkp=C:\MCBkp /grant:Todos,Change",
                       "msiexec /package " & If(Msi.Contains(" "), """" & Msi & """", Msi) & " /QN IACCEPTSQLNCLILICENSETERMS=YES"},
                      Executa(F, Escolhe("tgViaFarma")))
     End Sub
@@ -100,9 +100,14 @@ net share MCBkp=C:\MCBkp /grant:Todos,Full"
         File.Copy("/usr/share/fonts/truetype/dejavu/DejaVuSans.ttf", Path.Combine(Application.StartupPath, "Fonts", "DejaVuSans.ttf"))
         File.WriteAllText(Path.Combine(Application.StartupPath, "Fonts", "Falsa.ttf"), "não é uma fonte")
         SoLiga(F.tgFontes)
+        Microsoft.Win32.Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\Microsoft\Windows NT\CurrentVersion\Fonts", False)
         Dialogos(Sub() F.btExecutar.PerformClick())
         Assert.Equal({"Ocorreu um erro ao instalar a fonte C:\Windows\Fonts\Falsa.ttf"}, Advertencias(F))
         Assert.True(File.Exists("C:\Windows\Fonts\DejaVuSans.ttf"))
+        ' Registered, so that Windows loads it again after a restart; the file that is no font is not.
+        Dim Fontes As String = "HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows NT\CurrentVersion\Fonts"
+        Assert.Equal("DejaVuSans.ttf", Microsoft.Win32.Registry.GetValue(Fontes, "DejaVuSans", Nothing))
+        Assert.Null(Microsoft.Win32.Registry.GetValue(Fontes, "Falsa", Nothing))
         Assert.Equal(Color.Red, F.lblfontes.ForeColor)
     End Sub
 
