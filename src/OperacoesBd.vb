@@ -170,10 +170,11 @@ Public Class OperacoesBd
             StrCon = NewStrCon
         End If
         vStr = "SELECT name FROM sysobjects WHERE name = 'Produto'"
-        Dim BdConn As New SqlConnection(StrCon)
+        Dim BdConn As New SqlConnection
 
 
         Try
+            BdConn.ConnectionString = StrCon
             BdConn.Open()
             Dim mCmd As New SqlCommand(vStr, BdConn)
             vStr = mCmd.ExecuteScalar

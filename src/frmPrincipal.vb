@@ -375,6 +375,7 @@ Public Class frmPrincipal
                 End If
             End If
         End If
+        tcPrincipal.Enabled = True
         btAlterar.Enabled = True
         btExecutar.Enabled = True
         ' The summary depends only on whether any step added a message. btAdvertencia opens the
