@@ -600,7 +600,7 @@ Module Funcoes
 
         Try
             For i = 0 To fileInfo.Count - 1
-                FullPathOriginal = fileInfo(i).FullName.ToString
+                FullPathOriginal = fileInfo(i).FullName
                 'Veirifica a versão do windows para indicar o destino
                 If Environment.Is64BitOperatingSystem Then
                     'Windows 64 bits
@@ -654,7 +654,7 @@ Module Funcoes
             For i = 0 To fileInfo.Count - 1
                 Rtn = -2
                 Try
-                    FullPathOriginal = fileInfo(i).FullName.ToString
+                    FullPathOriginal = fileInfo(i).FullName
                     FullPathDestino = "C:\Windows\Fonts\" & fileInfo(i).Name
 
                     If (System.IO.File.Exists(FullPathDestino)) Then
@@ -696,15 +696,13 @@ Module Funcoes
         Dim i As Integer = 0
         Dim FullPathOriginal As String = ""
         Dim FullPathDestino As String = ""
-        Dim LN_Error As Integer
 
         fileInfo = dirInfo.GetFiles
 
         Try
             For i = 0 To fileInfo.Count - 1
-                LN_Error = -2
                 Try
-                    FullPathOriginal = fileInfo(i).FullName.ToString
+                    FullPathOriginal = fileInfo(i).FullName
 
                     If Environment.Is64BitOperatingSystem Then
                         'Windows 64 bits
@@ -972,7 +970,6 @@ Module Funcoes
 
         If Not Environment.OSVersion.Version.Major < 6 Then
             Executa.Verb = "runas"
-        Else
         End If
         Executa.Arguments = ""
         Executa.WindowStyle = ProcessWindowStyle.Hidden

@@ -28,7 +28,6 @@ Public Class OperacoesBd
     End Function
 
     Public Function ExecutaSql(ByVal vSql As String, Optional ByVal Dv As String = "|") As Integer
-        Dim m_Ok As Boolean = True
         Dim vRes As Integer = 0
         ' Dv is a String, but only its first character acts as the separator.
         Dim vlist As String() = vSql.Split(Dv)
@@ -49,7 +48,6 @@ Public Class OperacoesBd
             Next
         Catch ex As Exception
             vRes = -1
-            m_Ok = False
         Finally
             BdConn.Close()
         End Try

@@ -6,7 +6,7 @@ Public Class frmErro
 
         InitializeComponent()
 
-        If Not IsNothing(pErro) = True Then Erros = pErro
+        If Not IsNothing(pErro) Then Erros = pErro
 
     End Sub
 
@@ -20,7 +20,7 @@ Public Class frmErro
         'CONFIGURA A LARGURA DO GRID
         Grid.Columns(0).Width = 600
 
-        If Val(Erros.Count) > 0 Then
+        If Erros.Count > 0 Then
             IncluirGrid(Erros)
         Else
             Me.Close()

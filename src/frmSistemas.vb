@@ -1,4 +1,3 @@
-Imports System.Windows
 Public Class frmSistemas
     ''' <summary>
     ''' True for a server install, as passed to the constructor.
