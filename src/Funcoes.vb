@@ -143,7 +143,7 @@ Module Funcoes
             'Cria o objeto Shell.
             Shell = CType(CreateObject("WScript.Shell"), IWshRuntimeLibrary.WshShell)
             'A propriedade SpecialFolders do WshShell retorna o caminho do diretorio que estamos buscando.
-            FavoritosUserPath = Shell.SpecialFolders.Cast(Of Object).ElementAtOrDefault(4)
+            FavoritosUserPath = Shell.SpecialFolders(4)
 
             'Navega para cada item do dictionary.
             For Each DescItem As String In ListaAtalhos.Keys
@@ -218,7 +218,7 @@ Module Funcoes
             'Cria o objeto Shell.
             Shell = CType(CreateObject("WScript.Shell"), IWshRuntimeLibrary.WshShell)
             'A propriedade SpecialFolders do WshShell retorna o caminho do diretorio que estamos buscando.
-            FavoritosUserPath = Shell.SpecialFolders.Cast(Of Object).ElementAtOrDefault(14)
+            FavoritosUserPath = Shell.SpecialFolders(14)
 
 
             For Each DescItem As String In ListaInicializar.Keys

@@ -1,6 +1,5 @@
 ' Stand-in for the Windows Script Host object model (COM object WScript.Shell, IWshRuntimeLibrary),
 ' which this machine lacks: special folders and shortcuts kept as plain text files.
-Imports System.Collections
 Imports System.Collections.Generic
 Imports System.IO
 Imports System.Runtime.InteropServices
@@ -45,7 +44,6 @@ Namespace IWshRuntimeLibrary
     End Class
 
     Public Class WshCollection
-        Implements IEnumerable
 
         Private ReadOnly Itens As List(Of String)
 
@@ -58,10 +56,6 @@ Namespace IWshRuntimeLibrary
                 Return Itens(CInt(Index))
             End Get
         End Property
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return Itens.GetEnumerator()
-        End Function
     End Class
 
     ' A shortcut file holds one "Name=value" line for each of its properties.
