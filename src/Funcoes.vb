@@ -57,8 +57,8 @@ Module Funcoes
     Public Sub ExcluiAtalhos()
         'Variaveis\constantes'
         Dim shell As Object = CreateObject("WScript.Shell")
-        Dim FavoritosUserPath As String = shell.specialFolders(4)
-        Dim dirInfo As New System.IO.DirectoryInfo(FavoritosUserPath)
+        Dim AreaTrabalhoUserPath As String = shell.specialFolders(4)
+        Dim dirInfo As New System.IO.DirectoryInfo(AreaTrabalhoUserPath)
         Dim files() As System.IO.FileInfo = dirInfo.GetFiles("*.lnk")
 
         Try
@@ -126,7 +126,7 @@ Module Funcoes
     '*******************************************************************/
     Public Function CriaAtalho(ByVal ListaAtalhos As Dictionary(Of String, String)) As Boolean
         'Variaveis\constantes'
-        Dim FavoritosUserPath As String = ""
+        Dim AreaTrabalhoUserPath As String = ""
         Dim Resultado As Boolean = False
         Dim Atalho As IWshRuntimeLibrary.WshShortcut
         Dim Shell As IWshRuntimeLibrary.WshShell
@@ -143,7 +143,7 @@ Module Funcoes
             'Cria o objeto Shell.
             Shell = CType(CreateObject("WScript.Shell"), IWshRuntimeLibrary.WshShell)
             'A propriedade SpecialFolders do WshShell retorna o caminho do diretorio que estamos buscando.
-            FavoritosUserPath = Shell.SpecialFolders(4)
+            AreaTrabalhoUserPath = Shell.SpecialFolders(4)
 
             'Navega para cada item do dictionary.
             For Each DescItem As String In ListaAtalhos.Keys
@@ -183,7 +183,7 @@ Module Funcoes
                         IniciarEm = GeraPathIniciarEm(ValorAtalho)
                 End Select
 
-                Atalho = CType(Shell.CreateShortcut(FavoritosUserPath & "\" & DescricaoIcone & ".lnk"), IWshRuntimeLibrary.WshShortcut)
+                Atalho = CType(Shell.CreateShortcut(AreaTrabalhoUserPath & "\" & DescricaoIcone & ".lnk"), IWshRuntimeLibrary.WshShortcut)
                 Atalho.WorkingDirectory = IniciarEm
                 Atalho.IconLocation = IconPath
                 Atalho.TargetPath = ExePath
@@ -202,9 +202,9 @@ Module Funcoes
         Return (Resultado)
     End Function
     'FUNÇÃO PARA CRIAR ATALHO NA INICIALIZAÇÃO
-    Public Function CriaIniciarlizar(ByVal ListaInicializar As Dictionary(Of String, String)) As Boolean
+    Public Function CriaInicializar(ByVal ListaInicializar As Dictionary(Of String, String)) As Boolean
 
-        Dim FavoritosUserPath As String = ""
+        Dim InicializarUserPath As String = ""
         Dim Resultado As Boolean = False
         Dim Atalho As IWshRuntimeLibrary.WshShortcut
         Dim Shell As IWshRuntimeLibrary.WshShell
@@ -218,7 +218,7 @@ Module Funcoes
             'Cria o objeto Shell.
             Shell = CType(CreateObject("WScript.Shell"), IWshRuntimeLibrary.WshShell)
             'A propriedade SpecialFolders do WshShell retorna o caminho do diretorio que estamos buscando.
-            FavoritosUserPath = Shell.SpecialFolders(14)
+            InicializarUserPath = Shell.SpecialFolders(14)
 
 
             For Each DescItem As String In ListaInicializar.Keys
@@ -233,7 +233,7 @@ Module Funcoes
                         IconPath = ExePath
                         IniciarEm = GeraPathIniciarEm(ValorAtalho)
 
-                        Atalho = CType(Shell.CreateShortcut(FavoritosUserPath & "\" & DescricaoIcone & ".lnk"), IWshRuntimeLibrary.WshShortcut)
+                        Atalho = CType(Shell.CreateShortcut(InicializarUserPath & "\" & DescricaoIcone & ".lnk"), IWshRuntimeLibrary.WshShortcut)
                         Atalho.WorkingDirectory = IniciarEm
                         Atalho.IconLocation = IconPath
                         Atalho.TargetPath = ExePath

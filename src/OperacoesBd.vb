@@ -159,12 +159,11 @@ Public Class OperacoesBd
 
     Public Function VerificaBdRemoto(ByVal Host As String, Optional ByVal NewStrCon As String = "") As Boolean
 
-        Dim vSql As String = ""
+        Dim vStrConOriginal As String = ""
         Dim vStr As String = ""
         If NewStrCon <> "" Then
-            ' vSql is reused to hold the current connection string, so it can be put back after
-            ' the check.
-            vSql = StrCon
+            ' Keeps the current connection string, so it can be put back after the check.
+            vStrConOriginal = StrCon
             StrCon = NewStrCon
         End If
         vStr = "SELECT name FROM sysobjects WHERE name = 'Produto'"
@@ -186,7 +185,7 @@ Public Class OperacoesBd
         End Try
         ' Runs after the Try block because every error is caught there, so the original connection
         ' string is always restored.
-        If NewStrCon <> "" Then StrCon = vSql
+        If NewStrCon <> "" Then StrCon = vStrConOriginal
     End Function
 
     Public Function VerificaBanco(ByVal Host As String, ByVal Banco As String) As Boolean

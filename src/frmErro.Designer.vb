@@ -22,23 +22,23 @@ Partial Class frmErro
     'Não o modifique usando o editor de códigos.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.MetroTile1 = New MetroFramework.Controls.MetroTile()
+        Me.btFechar = New MetroFramework.Controls.MetroTile()
         Me.Grid = New System.Windows.Forms.DataGridView()
         CType(Me.Grid, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
-        'MetroTile1
+        'btFechar
         '
-        Me.MetroTile1.ActiveControl = Nothing
-        Me.MetroTile1.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.MetroTile1.Location = New System.Drawing.Point(278, 427)
-        Me.MetroTile1.Name = "MetroTile1"
-        Me.MetroTile1.Size = New System.Drawing.Size(150, 42)
-        Me.MetroTile1.Style = MetroFramework.MetroColorStyle.Green
-        Me.MetroTile1.TabIndex = 1
-        Me.MetroTile1.Text = "Fechar"
-        Me.MetroTile1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.MetroTile1.UseSelectable = True
+        Me.btFechar.ActiveControl = Nothing
+        Me.btFechar.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.btFechar.Location = New System.Drawing.Point(278, 427)
+        Me.btFechar.Name = "btFechar"
+        Me.btFechar.Size = New System.Drawing.Size(150, 42)
+        Me.btFechar.Style = MetroFramework.MetroColorStyle.Green
+        Me.btFechar.TabIndex = 1
+        Me.btFechar.Text = "Fechar"
+        Me.btFechar.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.btFechar.UseSelectable = True
         '
         'Grid
         '
@@ -58,7 +58,7 @@ Partial Class frmErro
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(706, 481)
         Me.Controls.Add(Me.Grid)
-        Me.Controls.Add(Me.MetroTile1)
+        Me.Controls.Add(Me.btFechar)
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "frmErro"
@@ -69,6 +69,6 @@ Partial Class frmErro
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents MetroTile1 As MetroFramework.Controls.MetroTile
+    Friend WithEvents btFechar As MetroFramework.Controls.MetroTile
     Friend WithEvents Grid As System.Windows.Forms.DataGridView
 End Class

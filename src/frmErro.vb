@@ -37,11 +37,11 @@ Public Class frmErro
             Grid.Rows.Add(Dados(Y))
         Next
 
-        MetroTile1.Focus()
+        btFechar.Focus()
 
     End Sub
 
-    Private Sub MetroTile1_Click(sender As Object, e As EventArgs) Handles MetroTile1.Click
+    Private Sub btFechar_Click(sender As Object, e As EventArgs) Handles btFechar.Click
         Me.Close()
     End Sub
 

@@ -173,7 +173,7 @@ Public Class frmPrincipal
             If tgInicializar.Checked Then
                 lblStatus.Text = "Criando atalhos no inicializar..."
                 Pause(1)
-                If CriaIniciarlizar(Sistemas) = False Then
+                If CriaInicializar(Sistemas) = False Then
                     Erro.Add("Erro ao criar os atalhos do sistema no inicializar.")
                     lblInicializar.ForeColor = Color.Red
                 End If
