@@ -8,10 +8,10 @@ Module Funcoes
     Public UsuarioBd As String = "Elbera"
     Public SenhaBd As String = "<SENHA_BD>"
 
-    'A funçao Pause usa o argumento Intervalo para pausar o processo pelos milesimos de segundos especificados.
     <DllImport("gdi32", EntryPoint:="AddFontResource")> Public Function AddFontResource(ByVal lpFileName As String) As Integer
     End Function
     Public Declare Function SetComputerName Lib "Kernel32" Alias "SetComputerNameA" (ByVal lpcomputername As String) As Long
+    'A funçao Pause usa o argumento Intervalo para pausar o processo pelos milesimos de segundos especificados.
     Public Sub Pause(ByVal Intervalo As Single)
 
         Intervalo = Intervalo * 1000 'Transforma o valor double em milesimos de segundos.
