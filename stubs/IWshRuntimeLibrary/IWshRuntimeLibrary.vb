@@ -44,7 +44,6 @@ Namespace IWshRuntimeLibrary
     End Class
 
     Public Class WshCollection
-
         Private ReadOnly Itens As List(Of String)
 
         Friend Sub New(pItens As List(Of String))
